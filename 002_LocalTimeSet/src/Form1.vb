@@ -43,7 +43,7 @@ Public Class Form1
     End Sub
 
     Private Async Sub Me_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        Dim url As String = "https://www.google.com/?gws_rd=ssl" 'Google
+        Dim url As String = My.Settings.TimeUrl 'Google
 
         'リクエストのオブジェクトを作成
         Dim req As System.Net.HttpWebRequest = Nothing

@@ -43,6 +43,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.google.com/?gws_rd=ssl")>  _
+        Public ReadOnly Property TimeUrl() As String
+            Get
+                Return CType(Me("TimeUrl"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -1,0 +1,16 @@
+/* Stand-in for kernel32.dll's SetLocalTime under Mono (Mono maps kernel32.dll to its own process,
+   so this library, preloaded with LD_PRELOAD, provides the symbol). It does not touch the clock:
+   it prints the SYSTEMTIME it was given on standard output and returns TRUE. */
+#include <stdio.h>
+
+typedef struct {
+    unsigned short wYear, wMonth, wDayOfWeek, wDay, wHour, wMinute, wSecond, wMilliseconds;
+} SYSTEMTIME;
+
+int SetLocalTime(const SYSTEMTIME *t)
+{
+    printf("SetLocalTime %04u-%02u-%02u %02u:%02u:%02u.%03u\n", t->wYear, t->wMonth, t->wDay,
+           t->wHour, t->wMinute, t->wSecond, t->wMilliseconds);
+    fflush(stdout);
+    return 1;
+}
