@@ -1,5 +1,21 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class SettingForm
     Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
 
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
     'Windows フォーム デザイナーを使用して変更できます。  
@@ -1059,4 +1075,86 @@ Partial Class SettingForm
 
     End Sub
 
+    Friend WithEvents Label3_G1 As System.Windows.Forms.Label
+    Friend WithEvents Button1_G1 As System.Windows.Forms.Button
+    Friend WithEvents Label9_G2 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown7_G2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown5_G2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown6_G2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CheckBox3_G2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2_G2 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox2_G1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label2_G1 As System.Windows.Forms.Label
+    Friend WithEvents Label1_G1 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1_G1 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label8_G2 As System.Windows.Forms.Label
+    Friend WithEvents Label7_G2 As System.Windows.Forms.Label
+    Friend WithEvents Label4_G2 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown1_G2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label1_G2 As System.Windows.Forms.Label
+    Friend WithEvents Label6_G2 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1_G2 As System.Windows.Forms.CheckBox
+    Friend WithEvents NumericUpDown4_G2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label3_G2 As System.Windows.Forms.Label
+    Friend WithEvents Label5_G2 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown2_G2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown3_G2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label2_G2 As System.Windows.Forms.Label
+    Friend WithEvents RadioButton2_G2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1_G2 As System.Windows.Forms.RadioButton
+    Friend WithEvents NumericUpDown8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox14 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox13 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents NumericUpDown11 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton
+    Friend WithEvents NumericUpDown12 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents NumericUpDown9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents RadioButton4 As System.Windows.Forms.RadioButton
+    Friend WithEvents NumericUpDown10 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox12 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button2_G3 As System.Windows.Forms.Button
+    Friend WithEvents Button1_G3 As System.Windows.Forms.Button
+    Friend WithEvents TabControl1_G3 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1_G3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2_G3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3_G3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage4_G3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage5_G3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage6_G3 As System.Windows.Forms.TabPage
+    Friend WithEvents Other_G3 As System.Windows.Forms.TabPage
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown13 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents Timer4 As System.Windows.Forms.Timer
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
 End Class

@@ -6,7 +6,7 @@ Imports CefSharp
 Partial Public Class SettingForm
 
 
-    Private Async Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Async Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
         ' Stopped so that a tick awaiting browser reloads cannot overlap with the next tick.
         Timer1.Stop()
@@ -151,7 +151,7 @@ Partial Public Class SettingForm
     End Sub
 
 
-    Private Async Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Async Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
         Timer4.Stop()
 
         If System.Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable() = False Then
