@@ -34,6 +34,10 @@ Public Class BtsTimerTests
         App.WaitFor(Function() App.Setting.TimeStop AndAlso MenuColor() = Color.FromArgb(255, 192, 192))
         App.OnUi(Sub() mondayTen.Checked = True)
         App.WaitComment("月曜日 10時になったため動作を再開します")
+        App.OnUi(Sub() App.Form.緊急停止ToolStripMenuItem.PerformClick())
+        App.WaitFor(Function() App.Form.Emergency AndAlso MenuColor() = Color.FromArgb(255, 192, 192))
+        App.OnUi(Sub() App.Form.緊急停止ToolStripMenuItem.PerformClick())
+        App.WaitFor(Function() Not App.Form.Emergency AndAlso MenuColor() = Color.FromArgb(192, 255, 192))
         ShiftTo(#2026-12-13 10:00:10#)
         App.WaitComment("日曜日のため動作を停止します。")
     End Sub
