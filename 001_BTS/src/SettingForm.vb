@@ -220,12 +220,8 @@ Partial Public Class SettingForm
         Next
         If File.Exists("log\UserData\setting.data") Then
             Dim saved = File.ReadAllLines("log\UserData\setting.data").Select(Function(l) l.Split("="c)).ToDictionary(Function(p) p(0), Function(p) p(1))
-            For Each c As Object In SettingControls(Me)
-                If saved.ContainsKey(c.Name) AndAlso TypeOf c Is NumericUpDown Then
-                    c.Value = CDec(saved(c.Name))
-                ElseIf saved.ContainsKey(c.Name) Then
-                    c.Checked = CBool(saved(c.Name))
-                End If
+            For Each c As Object In SettingControls(Me).Where(Function(ctl) saved.ContainsKey(ctl.Name))
+                If TypeOf c Is NumericUpDown Then c.Value = CDec(saved(c.Name)) Else c.Checked = CBool(saved(c.Name))
             Next
         End If
         MoneyChanged(Nothing, Nothing)
