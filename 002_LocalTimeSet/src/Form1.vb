@@ -34,7 +34,9 @@ Public Class Form1
         sysTm.wSecond = dtm.Second
         sysTm.wMiliseconds = dtm.Millisecond
 
-        SetLocalTime(sysTm)
+        If Not SetLocalTime(sysTm) Then
+            Comment("ローカル時刻の更新に失敗しました")
+        End If
     End Sub
 
     Private Sub Comment(Com As String)
@@ -69,6 +71,9 @@ Public Class Form1
                 SetSysTime(DateTime.Parse(DateTimeStr).ToLocalTime)
                 Comment(DateTimeStr)
             End Using
+        Catch ex As Exception
+            Comment("時刻の取得に失敗しました")
+            Comment(ex.Message)
         Finally
             Comment("リクエストを終了します")
             'リクエストを終了
