@@ -93,6 +93,13 @@ Public Class BtsTimerTests
         App.WaitComment("ブラウザをリロードしました。")
         Assert.Equal("undefined", App.Eval(hl, "typeof window.before"))
         Assert.Contains("2026/12/15", App.OnUi(Function() App.Form.Text))
+
+        ' Without the page clock nothing is reloaded, and the schedule goes on.
+        App.Eval(hl, "document.getElementById('time').remove();")
+        ShiftTo(#2026-12-15 07:59:59#)
+        App.WaitComment("ハイロータイムが正常に取得できなかったためリロードが正常に行われていない可能性があります。")
+        ShiftTo(#2026-12-14 10:00:10#)
+        App.WaitFor(Function() Not App.Setting.TimeStop)
     End Sub
 
     <Fact>
@@ -138,9 +145,11 @@ Public Class BtsTimerTests
     <Fact>
     Public Sub LoggedOutRealAccountLogsInAgainWithTheSavedLogin()
         Dim hl = App.AddBrowser()
-        SaveLogin("1234567", "pass1234")
         App.OnUi(Sub() App.Form.RealLogin = True)
         hl.Browser.Load("https://trade.highlow.com/LogOff")
+        ' With no saved login it fails and the watchdog goes on, so it logs in once the login is saved.
+        App.WaitComment("ログインに失敗しました。")
+        SaveLogin("1234567", "pass1234")
         App.WaitComment("ログアウトされていたため、再ログインしました。")
         App.WaitBalance(hl, "¥123,456")
     End Sub

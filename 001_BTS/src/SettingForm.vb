@@ -54,10 +54,22 @@ Partial Public Class SettingForm
                                 End Using
                                 If LoginStr = "" Then
                                     Autoflgmeg = "失敗"
+                                    If Autologin Then
+                                        ReloadLogin = False
+                                        Autologin = False
+                                        Invoke(New SetFocusDelegate(AddressOf myBrowser.Parent.Dispose))
+                                        myBrowser.Dispose()
+                                    End If
                                     Exit Sub
                                 End If
                             Catch ex As Exception
                                 Autoflgmeg = "失敗"
+                                If Autologin Then
+                                    ReloadLogin = False
+                                    Autologin = False
+                                    Invoke(New SetFocusDelegate(AddressOf myBrowser.Parent.Dispose))
+                                    myBrowser.Dispose()
+                                End If
                                 Exit Sub
                             End Try
                             Invoke(DelegateLog2)
@@ -180,6 +192,7 @@ Partial Public Class SettingForm
 
                     End Select
                 Catch ex As Exception
+                    If myBrowser.IsDisposed Then myBrowser = Nothing
                 End Try
             Loop
         End If

@@ -68,7 +68,7 @@ Partial Public Class SettingForm
                         Dim time As String = CStr(Browser.Browser.EvaluateScriptAsync("function LC() {var a = document.querySelector('#time');if(a){return a.innerText;}else{return 'false'}};LC();").Result.Result)
                         If time = "false" Then
                             m_form1.Comment("ハイロータイムが正常に取得できなかったためリロードが正常に行われていない可能性があります。")
-                            Exit Sub
+                            Exit For
                         End If
                         time = time.Replace(":", "")
                         ' The page clock "08:00:00" loses its colons and becomes 80000. All
