@@ -17,6 +17,16 @@ Public Class BtsTimerTests
         Return App.OnUi(Function() CType(App.Setting.TabControl1_G3.Controls.Find(name, True).Single(), CheckBox))
     End Function
 
+    ' Closes the other window when the first has loaded, while the windows are being reloaded in turn.
+    Private Sub CloseWhenLoaded(loading As HlFrom, other As HlFrom)
+        Dim handler As EventHandler(Of CefSharp.LoadingStateChangedEventArgs) = Nothing
+        handler = Sub()
+                      RemoveHandler loading.Browser.LoadingStateChanged, handler
+                      App.OnUi(Sub() other.Close())
+                  End Sub
+        AddHandler loading.Browser.LoadingStateChanged, handler
+    End Sub
+
     Private Function MenuColor() As Color
         Return App.OnUi(Function() App.Form.MenuStrip1.BackColor)
     End Function
@@ -89,6 +99,7 @@ Public Class BtsTimerTests
         App.OnUi(Sub() App.Setting.CheckBox12.Checked = False)
 
         App.Eval(hl, "for (var i = 1; i < 100; i++) clearInterval(i); document.getElementById('time').innerText = '07:59:59'; window.before = 1;")
+        CloseWhenLoaded(hl, App.AddBrowser())
         ShiftTo(#2026-12-15 07:59:59#)
         App.WaitComment("ブラウザをリロードしました。")
         Assert.Equal("undefined", App.Eval(hl, "typeof window.before"))
@@ -158,6 +169,7 @@ Public Class BtsTimerTests
     Public Sub AfterANetworkOutageTimeDiffIsRecomputedAndEveryWindowReloaded()
         Dim hl = App.AddBrowser()
         App.Eval(hl, "window.before = 1")
+        CloseWhenLoaded(hl, App.AddBrowser())
         App.OnUi(Sub()
                      App.Setting.TimeDiff = TimeSpan.FromHours(5)
                      App.Setting.network = True

@@ -76,12 +76,13 @@ Partial Public Class SettingForm
                         ' first browser's time is read, because of the Exit For below.
                         If Integer.Parse(time) <= 80000 Then
                             Await Task.Delay(3000)
-                            For Each newbrowser In m_form1.HighLow
+                            For Each newbrowser In m_form1.HighLow.ToList()
+                                If Not m_form1.HighLow.Contains(newbrowser) Then Continue For
                                 newbrowser.ReloadTub()
                                 ' Polls on the thread pool so the UI thread stays free while
                                 ' ReloadTub runs and the reload flag is cleared.
                                 Await Task.Run(Sub()
-                                                   While newbrowser.reload = True
+                                                   While newbrowser.reload = True AndAlso Not newbrowser.IsDisposed
                                                        Threading.Thread.Sleep(200)
                                                    End While
                                                End Sub)
@@ -312,7 +313,7 @@ Partial Public Class SettingForm
         Dim LC As List(Of HlFrom)
 
         If m_form1.HighLow.Count > 0 Then
-            LC = m_form1.HighLow
+            LC = m_form1.HighLow.ToList()
             For Each HLF In LC
                 If m_form1.HighLow.Contains(HLF) Then
                     AddHandler HLF.Browser.LoadingStateChanged, AddressOf HLF.WebBrowserOnLoadingStateChanged
@@ -320,7 +321,7 @@ Partial Public Class SettingForm
                     HLF.reload = True
                     HLF.Browser.Load(str)
                     Await Task.Run(Sub()
-                                       While HLF.reload = True
+                                       While HLF.reload = True AndAlso Not HLF.IsDisposed
                                            System.Threading.Thread.Sleep(200)
                                        End While
                                    End Sub)
