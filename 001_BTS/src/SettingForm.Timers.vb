@@ -22,7 +22,7 @@ Partial Public Class SettingForm
         Dim NowAddTimeDiff = DateTime.Now.Add(TimeDiff)
 
         Dim Nowday = NowAddTimeDiff.ToString("dddd")
-        Dim Nowstring1 = Nowday.Replace("月曜日", "Sun_").Replace("火曜日", "Mon_").Replace("水曜日", "Tue_").Replace("木曜日", "Wed_").Replace("金曜日", "Fri_").Replace("土曜日", "Sat_")
+        Dim Nowprefix = Nowday.Replace("月曜日", "Sun_").Replace("火曜日", "Mon_").Replace("水曜日", "Tue_").Replace("木曜日", "Wed_").Replace("金曜日", "Fri_").Replace("土曜日", "Sat_")
 
         ' "%H" gives the hour without a leading zero, e.g. "8", as used in the schedule checkbox
         ' names.
@@ -130,7 +130,7 @@ Partial Public Class SettingForm
             For Each tp As TabPage In TabControl1_G3.Controls
                 If tp.Text <> "その他" Then
                     For Each cbx As CheckBox In tp.Controls
-                        If cbx.Name = Nowstring1 & Nowtime Then
+                        If cbx.Name = Nowprefix & Nowtime Then
                             If cbx.Checked = True Then
                                 If TimeStop = True Then
                                     TimeStop = False
@@ -203,61 +203,61 @@ Partial Public Class SettingForm
                     ' all limit checks and leaves the flags unchanged.
                     Dim BalanceG As Integer = System.Convert.ToInt32(Regex.Replace(result(2), "[^\d]", ""))
                     If CheckBox13.Checked = True Then
-                        ' x, y and z latch the take-profit, stop-loss and minimum-balance halts.
-                        ' Messages appear only when a flag changes.
+                        ' ProfitStop, LossStop and LowBalanceStop latch the take-profit, stop-loss and
+                        ' minimum-balance halts. Messages appear only when a flag changes.
                         If Integer.Parse(TextBox3.Text.Replace(",", "")) < BalanceG Then
-                            If x = False Then
-                                x = True
+                            If ProfitStop = False Then
+                                ProfitStop = True
                                 m_form1.Comment("勝ち逃げ設定額より口座残高が上回った為エントリーを停止します。")
                                 m_form1.Alert("勝ち逃げ設定額に到達しました。")
                             End If
                         Else
-                            If x = True Then
-                                x = False
+                            If ProfitStop = True Then
+                                ProfitStop = False
                                 m_form1.Comment("勝ち逃げ設定額より口座残高が下回った為エントリーを再開します。")
                                 m_form1.Alert("勝ち逃げ設定が変更されたため取引を再開します。")
                             End If
                         End If
                     Else
-                        If x = True Then
+                        If ProfitStop = True Then
                             m_form1.Comment("勝ち逃げ設定が変更されたため取引を再開します。")
                             m_form1.Alert("勝ち逃げ設定が変更されたため取引を再開します。")
-                            x = False
+                            ProfitStop = False
                         End If
                     End If
                     If CheckBox14.Checked = True Then
                         If Integer.Parse(TextBox4.Text.Replace(",", "")) > BalanceG Then
-                            If y = False Then
-                                y = True
+                            If LossStop = False Then
+                                LossStop = True
                                 m_form1.Comment("ストップロス設定額より口座残高が下回った為エントリーを停止します。")
                                 m_form1.Alert("ストップ設定額に到達しました。")
                             End If
                         Else
-                            If y = True Then
-                                y = False
+                            If LossStop = True Then
+                                LossStop = False
                                 m_form1.Comment("ストップロス設定額より口座残高が上回った為エントリーを再開します。")
                                 m_form1.Alert("ストップ設定が変更されたため取引を再開します。")
                             End If
                         End If
                     Else
-                        If y = True Then
+                        If LossStop = True Then
                             m_form1.Comment("ストップ設定が変更されたため取引を再開します。")
                             m_form1.Alert("ストップ設定が変更されたため取引を再開します。")
-                            y = False
+                            LossStop = False
                         End If
                     End If
                     If BalanceG < 1000 Then
-                        If z = False Then
-                            z = True
+                        If LowBalanceStop = False Then
+                            LowBalanceStop = True
                             m_form1.Comment("口座残高が1000円を切った為エントリーを停止します。")
                         End If
                     Else
-                        If z = True Then
-                            z = False
+                        If LowBalanceStop = True Then
+                            LowBalanceStop = False
                         End If
                     End If
                     ' Entries are blocked while any one of the three limits is active.
-                    If x = False AndAlso y = False AndAlso z = False Then
+                    If ProfitStop = False AndAlso LossStop = False AndAlso LowBalanceStop = False Then
                         BalanceFlag = False
                     Else
                         BalanceFlag = True

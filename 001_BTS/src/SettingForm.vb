@@ -13,13 +13,13 @@ Partial Public Class SettingForm
             Await Task.Delay(1000)
             e.Browser.StopLoad()
             myBrowser.SetZoomLevel(-2)
-            Dim Blflg As Boolean = False
+            Dim LoginTried As Boolean = False
             Do While myBrowser IsNot Nothing
                 Try
                     Await Task.Delay(500)
-                    Dim address2 As String = myBrowser.EvaluateScriptAsync("function MyStatusName() {var a = document.querySelector('head > title');if (a) {return a.innerText;};return null};MyStatusName();").Result.Result.ToString()
-                    address2 = EraceCtrlString(address2)
-                    Select Case address2
+                    Dim title As String = myBrowser.EvaluateScriptAsync("function MyStatusName() {var a = document.querySelector('head > title');if (a) {return a.innerText;};return null};MyStatusName();").Result.Result.ToString()
+                    title = EraceCtrlString(title)
+                    Select Case title
                         Case "ログイン |   HighLow ", "HighLow - My Account"
                             If Logout Then
                                 Invoke(New SendById(AddressOf DateTimeCheackById), "Logout", "Logout", Nothing)
@@ -30,7 +30,7 @@ Partial Public Class SettingForm
                                 Exit Sub
 
                             End If
-                            If Blflg Then Continue Do
+                            If LoginTried Then Continue Do
                             If Not Autologin Then
                                 If m_form1.RealLogin Then Invoke(New SendById(AddressOf DateTimeCheackById), "Logout", "Logout", Nothing)
                             End If
@@ -73,7 +73,7 @@ Partial Public Class SettingForm
                                 Exit Sub
                             End Try
                             Invoke(DelegateLog2)
-                            Blflg = True
+                            LoginTried = True
                             If Not Autologin Then
                                 Dim Answer As DialogResult
                                 Invoke(Sub() Answer = MessageBox.Show("保存されているログイン情報で" & vbCrLf & "ログインを行いますか？", "BTS", MessageBoxButtons.YesNo, MessageBoxIcon.Information))
@@ -209,9 +209,9 @@ Partial Public Class SettingForm
     Public RBFlg As Boolean
     Public ReHLFlg As Boolean
     Public network As Boolean
-    Public x As Boolean
-    Public y As Boolean
-    Public z As Boolean
+    Public ProfitStop As Boolean
+    Public LossStop As Boolean
+    Public LowBalanceStop As Boolean
     Public Autoflgmeg As String
     Public TimeDiff As TimeSpan
 

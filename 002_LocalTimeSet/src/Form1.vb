@@ -19,7 +19,7 @@ Public Class Form1
         Dim wHour As Short
         Dim wMinute As Short
         Dim wSecond As Short
-        Dim wMiliseconds As Short
+        Dim wMilliseconds As Short
     End Structure
 
     'システムのローカル時刻を設定する
@@ -32,7 +32,7 @@ Public Class Form1
         sysTm.wHour = dtm.Hour
         sysTm.wMinute = dtm.Minute
         sysTm.wSecond = dtm.Second
-        sysTm.wMiliseconds = dtm.Millisecond
+        sysTm.wMilliseconds = dtm.Millisecond
 
         If Not SetLocalTime(sysTm) Then
             Comment("ローカル時刻の更新に失敗しました")
