@@ -310,11 +310,8 @@ Partial Public Class SettingForm
     ''' focusing its chart.
     ''' </summary>
     Private Async Function HLBRO(str As String) As Task
-        Dim LC As List(Of HlFrom)
-
         If m_form1.HighLow.Count > 0 Then
-            LC = m_form1.HighLow.ToList()
-            For Each HLF In LC
+            For Each HLF In m_form1.HighLow.ToList()
                 If m_form1.HighLow.Contains(HLF) Then
                     AddHandler HLF.Browser.LoadingStateChanged, AddressOf HLF.WebBrowserOnLoadingStateChanged
                     ' Set before Load so the wait below cannot pass before loading starts.
@@ -325,9 +322,8 @@ Partial Public Class SettingForm
                                            System.Threading.Thread.Sleep(200)
                                        End While
                                    End Sub)
-                    Dim others As HlFrom = HLF
                     Await Task.Delay(200)
-                    others.ChartFocus()
+                    HLF.ChartFocus()
                 End If
             Next
         End If
