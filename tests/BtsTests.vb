@@ -1,7 +1,7 @@
 Imports System.Text
 Imports BTS
 
-' One test a job of BTS, through its forms as the program joins them, with the site and browser stand-ins.
+' BTS's functions, each driven through its forms against the site and browser stand-ins.
 <Collection("BTS")>
 Public Class BtsTests
     Inherits BtsTest
